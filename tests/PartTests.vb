@@ -27,8 +27,7 @@ Public Class PartTests
             Dim w = Tool("xdotool", "search --onlyvisible --maxdepth 1 --name .").Split(vbLf).Last()
             If w = "" OrElse Not seen.Add(w) Then Continue Do
             Threading.Thread.Sleep(300)
-            If part = "007" AndAlso boxes.Count = 0 Then
-                Assert.Equal("Eingabe-Titel", Tool("xdotool", "getwindowname " & w))
+            If Tool("xdotool", "getwindowname " & w) = "Eingabe-Titel" Then
                 boxes.Add("Eingabe-Titel")
                 Tool("xdotool", "mousemove --window " & w & " 20 20")
                 If typed <> "" Then Tool("xdotool", "type """ & typed & """")
@@ -47,10 +46,6 @@ Public Class PartTests
         Return boxes
     End Function
 
-    Private Shared Function Times(count As Integer, box As String) As String()
-        Return Enumerable.Repeat(box, count).ToArray()
-    End Function
-
     <Fact> Public Sub Part001ShowsTenTimesTen()
         Assert.Equal({"Programm-Meldung /  100"}, Run("001"))
     End Sub
@@ -60,7 +55,7 @@ Public Class PartTests
     End Sub
 
     <Fact> Public Sub Part003RepeatsWarningFiveTimes()
-        Assert.Equal(Times(5, "App / Achtung, das Programm wird noch wiederholt !!!"), Run("003"))
+        Assert.Equal(Enumerable.Repeat("App / Achtung, das Programm wird noch wiederholt !!!", 5), Run("003"))
     End Sub
 
     <Fact> Public Sub Part004WritesAndReadsFile()
