@@ -8,9 +8,9 @@ Module mWinMain
     End
   End Sub
 
-  Private Function Random(ByVal StartWert As Integer) As Integer
+  Private Function Random(ByVal HoechstWert As Integer) As Integer
     ' Rnd is below 1, so 6 yields 1 to 6.
-    Return Int(Rnd() * StartWert) + 1
+    Return Int(Rnd() * HoechstWert) + 1
   End Function
 
   Private Sub MYMAIN()
